@@ -361,6 +361,7 @@ Public Class Form1
         Dim strData As String
         strData = ""
         Dim j As New httpcontainer
+        j.url = Url
         Try
 
             Dim Response As System.Net.HttpWebResponse = web.GetResponse
@@ -519,6 +520,7 @@ Public Class Form1
         Dim sitemap_count As Integer = Try_Robots_file(domain)
         If sitemap_count = -1 Then
             debug_out_list.Add("Could not load robots.txt")
+            sitemap_count = 0
         Else
             debug_out_list.Add("Loaded " & sitemap_count.ToString & " sitemap links")
         End If
@@ -605,6 +607,9 @@ Public Class Form1
         ' Each write takes at most 20000 entries, so the buffer drains at most about 80000 links
         ' per second at the 250 ms tick.
         Dim count As Integer = 20000
+        ' For example, "C:\out\URL-list-0.txt". Existing files are appended to, so successive
+        ' batches build up one file.
+        Dim file As String = save_folder & "\" & save_prefix & "-" & url_offset.ToString & ".txt"
         SyncLock lock
             While listof_pages.Count > 0 And count > 0
 
@@ -633,9 +638,6 @@ Public Class Form1
         End SyncLock
 
 
-        ' For example, "C:\out\URL-list-0.txt". Existing files are appended to, so successive
-        ' batches build up one file.
-        Dim file As String = save_folder & "\" & save_prefix & "-" & url_offset.ToString & ".txt"
         If System.IO.File.Exists(file) Then
             System.IO.File.AppendAllText(file, sb.ToString)
         Else
@@ -693,5 +695,11 @@ Public Class Form1
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub CopyAllToClipboardToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyAllToClipboardToolStripMenuItem.Click
+        If TextBox1.Text <> "" Then
+            Clipboard.SetText(TextBox1.Text)
+        End If
     End Sub
 End Class
