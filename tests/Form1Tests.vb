@@ -92,6 +92,7 @@ Public Class Form1Tests
             Dim until = Now.AddSeconds(1)
             While Now < until
                 Application.DoEvents()
+                Threading.Thread.Sleep(20)
             End While
             Assert.Equal(1, Part(f, "listof_xml").Count)
         End Using
@@ -201,20 +202,22 @@ Public Class Form1Tests
         Dim folder = NewFolder()
         Using site As New Site, f As New Form1
             Dim u = site.Url
-            site.Serve("/index.xml", Sitemap(u & "/pages.xml", u & "/more.xml.gz", u & "/pages.xml", u & "/gone.xml", u & "/gone.xml.gz"))
+            site.Serve("/index.xml", Sitemap(u & "/pages.xml", u & "/more.xml.gz", u & "/pages.xml", u & "/gone.xml", u & "/gone.xml.gz", "http://127.0.0.1:1/down.xml"))
             site.Serve("/pages.xml", Sitemap(u & "/a", u & "/b"))
             site.Serve("/more.xml.gz", Sitemap(u & "/c", u & "/pages.xml"))
             Part(f, "TextBox8").Text = u & "/index.xml"
             Click(f, "Button7_Click")
             Browse(f, folder)
             Click(f, "Button2_Click")
-            WaitFor(Function() Part(f, "debug_out_list").Contains("404 Error: " & u & "/gone.xml.gz") And Part(f, "cur_threads") = 0 And Part(f, "listof_pages").Count = 0 And Not Part(f, "writing_file"))
+            WaitFor(Function() Part(f, "listof_xml").Count = 0 And Part(f, "cur_threads") = 0 And Part(f, "listof_pages").Count = 0 And Not Part(f, "writing_file"))
             Click(f, "Button3_Click")
 
             Dim log As List(Of String) = Part(f, "debug_out_list")
             Assert.Equal(1, log.Where(Function(l) l = "XML found: " & u & "/pages.xml").Count)
             Assert.Equal(1, site.Seen.Where(Function(s) s = "/pages.xml").Count)
             Assert.Contains("404 Error: " & u & "/gone.xml", log)
+            Assert.Contains("404 Error: " & u & "/gone.xml.gz", log)
+            Assert.Contains("Uncaught Error: http://127.0.0.1:1/down.xml", log)
             Assert.Equal({u & "/a", u & "/b", u & "/c"}, IO.File.ReadAllLines(Path.Combine(folder, "URL-list-0.txt")).OrderBy(Function(l) l))
         End Using
     End Sub
