@@ -82,24 +82,26 @@ Public Class Form1
             ' reduce_threads is set by the write timer from the buffer size. For example, max 10
             ' with reduce 3 lets at most 7 crawls run.
             If cur_threads < max_threads - reduce_threads Then
-                cur_threads += 1
-                ' Queue order is first in, first out. One crawl starts per 150 ms tick at most.
-                Dim xml As String = listof_xml(0)
-                listof_xml.RemoveAt(0)
+                SyncLock lock
+                    cur_threads += 1
+                    ' Queue order is first in, first out. One crawl starts per 150 ms tick at most.
+                    Dim xml As String = listof_xml(0)
+                    listof_xml.RemoveAt(0)
 
-                Dim proxy As String = ""
-                ' Proxies are handed out round-robin, and proxy_idx wraps back to 0 after the last
-                ' one.
-                If listof_proxies.Count > 0 Then
-                    proxy = listof_proxies(proxy_idx)
-                    proxy_idx += 1
-                    If proxy_idx = listof_proxies.Count Then
-                        proxy_idx = 0
+                    Dim proxy As String = ""
+                    ' Proxies are handed out round-robin, and proxy_idx wraps back to 0 after the last
+                    ' one.
+                    If listof_proxies.Count > 0 Then
+                        proxy = listof_proxies(proxy_idx)
+                        proxy_idx += 1
+                        If proxy_idx = listof_proxies.Count Then
+                            proxy_idx = 0
+                        End If
                     End If
-                End If
-                Dim t As New Threading.Thread(Sub() crawl_thread(xml, proxy))
-                t.IsBackground = True
-                t.Start()
+                    Dim t As New Threading.Thread(Sub() crawl_thread(xml, proxy))
+                    t.IsBackground = True
+                    t.Start()
+                End SyncLock
             End If
 
         End If
@@ -150,21 +152,23 @@ Public Class Form1
                 If ends_with(link, ".xml") Or ends_with(link, ".gz") Then
                     ' listof_all_xml remembers every sitemap ever queued, so nested sitemaps that
                     ' point back at each other are fetched once.
-                    If Not listof_all_xml.Contains(link) Then
-                        listof_all_xml.Add(link)
-                        listof_xml.Add(link)
-                        debug_out_list.Add("XML found: " & link)
-                    End If
+                    SyncLock lock
+                        If Not listof_all_xml.Contains(link) Then
+                            listof_all_xml.Add(link)
+                            listof_xml.Add(link)
+                            debug_out_list.Add("XML found: " & link)
+                        End If
+                    End SyncLock
                 Else
 
 
                     ' Pages are deduplicated by the value reg.hash_generator returns for "sha256",
                     ' not by the link text, so the set stores those values.
                     Dim hash = reg.hash_generator("sha256", link)
-                    If Not listof_all_pages.Contains(hash) Then
-                        If link.Contains("http") Then
+                    SyncLock lock
+                        If Not listof_all_pages.Contains(hash) Then
+                            If link.Contains("http") Then
 
-                            SyncLock lock
                                 ' With removeDuplicates off, nothing is added to listof_all_pages,
                                 ' so the check above always passes and every link is buffered.
                                 If removeDuplicates Then
@@ -172,21 +176,23 @@ Public Class Form1
                                     listof_all_pages.Add(hash)
                                 End If
                                 listof_pages.Add(link)
-                            End SyncLock
+                            End If
                         End If
-                    End If
+                    End SyncLock
 
                 End If
             Next
         Else
 
-            If j.response = 404 Then
-                debug_out_list.Add("404 Error: " & j.url)
-            ElseIf j.response = -100 Then
-                debug_out_list.Add("Time Out:" & j.url)
-            Else
-                debug_out_list.Add("Uncaught Error: " & j.url)
-            End If
+            SyncLock lock
+                If j.response = 404 Then
+                    debug_out_list.Add("404 Error: " & j.url)
+                ElseIf j.response = -100 Then
+                    debug_out_list.Add("Time Out:" & j.url)
+                Else
+                    debug_out_list.Add("Uncaught Error: " & j.url)
+                End If
+            End SyncLock
 
 
         End If
@@ -206,10 +212,10 @@ Public Class Form1
         Dim baseLength As Integer = source.Length
         endswith = endswith.ToLower
         Dim tagLength As Integer = endswith.Length
-        Dim idx As Integer = source.IndexOf(endswith)
-        ' Only the first occurrence is compared, so the result is True only when the suffix's
-        ' first appearance is at the very end. For "a.xml" with ".xml": 5 - 4 = 1 = idx.
-        If idx = baseLength - tagLength Then
+        Dim idx As Integer = source.LastIndexOf(endswith)
+        ' True when the suffix's last appearance is at the very end. For "a.xml" with ".xml":
+        ' 5 - 4 = 1 = idx.
+        If idx > -1 And idx = baseLength - tagLength Then
             Return True
         Else
             Return False
@@ -245,13 +251,15 @@ Public Class Form1
         ' interval after this one finishes.
         Timer2.Stop()
         Dim scroll As Boolean = False
-        While debug_out_list.Count > 0
-            Dim s As String = debug_out_list(0)
-            debug_out_list.RemoveAt(0)
-            TextBox1.SelectionStart = TextBox1.TextLength
-            TextBox1.SelectedText = s & vbNewLine
-            scroll = True
-        End While
+        SyncLock lock
+            While debug_out_list.Count > 0
+                Dim s As String = debug_out_list(0)
+                debug_out_list.RemoveAt(0)
+                TextBox1.SelectionStart = TextBox1.TextLength
+                TextBox1.SelectedText = s & vbNewLine
+                scroll = True
+            End While
+        End SyncLock
         If scroll = True Then
             TextBox1.Select(TextBox1.TextLength, 0)
             TextBox1.ScrollToCaret()
@@ -297,7 +305,7 @@ Public Class Form1
 
         If Not j.html = "" Then
 
-            Dim listof As List(Of String) = extract_links(j.html, "(?<=Sitemap:\ )[\w\W]*?\.xml\.gz")
+            Dim listof As List(Of String) = extract_links(j.html, "(?<=Sitemap:\ )\S*?\.xml\.gz")
 
             For Each link As String In listof
                     listof_xml.Add(link)
@@ -305,7 +313,7 @@ Public Class Form1
             Next
 
 
-            Dim listof_noGZ As List(Of String) = extract_links(j.html, "(?<=Sitemap:\ )[\w\W]*?\.xml")
+            Dim listof_noGZ As List(Of String) = extract_links(j.html, "(?<=Sitemap:\ )\S*?\.xml")
 
             For Each link As String In listof_noGZ
                 If Not listof_xml.Contains(link & ".gz") Then
@@ -333,36 +341,36 @@ Public Class Form1
 
     Function GetUrlGZ(Url As String, PostData As String, GZip As Boolean, proxy As String) As httpcontainer
 
-        Dim web As System.Net.HttpWebRequest = System.Net.WebRequest.Create(Url)
-        Dim wProxy As New System.Net.WebProxy
-        If Not proxy = "" Then
-
-            Dim proxyURL As String = "http://" & proxy
-            Dim uri As New System.Uri(proxyURL)
-
-            wProxy.Address = uri
-            web.Proxy = wProxy
-
-
-        End If
-
-        If GZip = True Then
-            web.Headers.Add(System.Net.HttpRequestHeader.AcceptEncoding, "gzip,deflate")
-        End If
-        If Not String.IsNullOrEmpty(PostData) Then
-            web.Method = "POST"
-
-            Dim byteData() As Byte = System.Text.Encoding.Default.GetBytes(PostData)
-            web.ContentLength = byteData.Length
-            Dim s As System.IO.Stream = web.GetRequestStream
-            s.Write(byteData, 0, byteData.Length)
-            s.Close()
-        End If
         Dim strData As String
         strData = ""
         Dim j As New httpcontainer
         j.url = Url
         Try
+            Dim web As System.Net.HttpWebRequest = System.Net.WebRequest.Create(Url)
+            Dim wProxy As New System.Net.WebProxy
+            If Not proxy = "" Then
+
+                Dim proxyURL As String = "http://" & proxy
+                Dim uri As New System.Uri(proxyURL)
+
+                wProxy.Address = uri
+                web.Proxy = wProxy
+
+
+            End If
+
+            If GZip = True Then
+                web.Headers.Add(System.Net.HttpRequestHeader.AcceptEncoding, "gzip,deflate")
+            End If
+            If Not String.IsNullOrEmpty(PostData) Then
+                web.Method = "POST"
+
+                Dim byteData() As Byte = System.Text.Encoding.Default.GetBytes(PostData)
+                web.ContentLength = byteData.Length
+                Dim s As System.IO.Stream = web.GetRequestStream
+                s.Write(byteData, 0, byteData.Length)
+                s.Close()
+            End If
 
             Dim Response As System.Net.HttpWebResponse = web.GetResponse
             Dim st As System.IO.Stream = InlineAssignHelper(st, Response.GetResponseStream)
@@ -378,13 +386,15 @@ Public Class Form1
         Catch ex As Exception
 
             ' Errors are sorted by message text. A 404 gives 404 and a timeout gives -100, which
-            ' crawl_thread reports. Anything else shows a message box, and html stays "".
+            ' crawl_thread reports. Anything else is logged, and html stays "".
             If ex.ToString.Contains("(404)") Then
                 j.response = 404
             ElseIf ex.ToString.Contains("The operation has timed out") Then
                 j.response = -100
             Else
-                MsgBox(ex.ToString)
+                SyncLock lock
+                    debug_out_list.Add(ex.Message)
+                End SyncLock
             End If
 
         End Try
@@ -638,11 +648,17 @@ Public Class Form1
         End SyncLock
 
 
-        If System.IO.File.Exists(file) Then
-            System.IO.File.AppendAllText(file, sb.ToString)
-        Else
-            System.IO.File.WriteAllText(file, sb.ToString)
-        End If
+        Try
+            If System.IO.File.Exists(file) Then
+                System.IO.File.AppendAllText(file, sb.ToString)
+            Else
+                System.IO.File.WriteAllText(file, sb.ToString)
+            End If
+        Catch ex As Exception
+            SyncLock lock
+                debug_out_list.Add("Could not write: " & file)
+            End SyncLock
+        End Try
         writing_file = False
 
     End Sub

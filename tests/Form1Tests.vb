@@ -183,6 +183,9 @@ Public Class Form1Tests
             site.Serve("/robots.txt", "User-agent: *" & vbCrLf & "Sitemap: " & site.Url & "/news.xml.gz" & vbCrLf & "Sitemap: " & site.Url & "/pages.xml" & vbCrLf)
             Assert.Empty(load())
             Assert.Equal({site.Url & "/news.xml.gz", site.Url & "/pages.xml"}, Part(f, "listof_xml"))
+            site.Serve("/robots.txt", "Sitemap: " & site.Url & "/pages.xml" & vbCrLf & "Sitemap: " & site.Url & "/news.xml.gz" & vbCrLf)
+            Assert.Empty(load())
+            Assert.Equal({site.Url & "/news.xml.gz", site.Url & "/pages.xml"}, Part(f, "listof_xml"))
 
             site.Clear()
             site.Serve("/sitemap.xml", Sitemap(site.Url & "/a"))
@@ -202,7 +205,7 @@ Public Class Form1Tests
         Dim folder = NewFolder()
         Using site As New Site, f As New Form1
             Dim u = site.Url
-            site.Serve("/index.xml", Sitemap(u & "/pages.xml", u & "/more.xml.gz", u & "/pages.xml", u & "/gone.xml", u & "/gone.xml.gz", "http://127.0.0.1:1/down.xml"))
+            site.Serve("/index.xml", Sitemap(u & "/pages.xml", u & "/more.xml.gz", u & "/pages.xml", u & "/gone.xml", u & "/gone.xml.gz", "http://127.0.0.1:1/down.xml", "http://[bad/x.xml.gz"))
             site.Serve("/pages.xml", Sitemap(u & "/a", u & "/b"))
             site.Serve("/more.xml.gz", Sitemap(u & "/c", u & "/pages.xml"))
             Part(f, "TextBox8").Text = u & "/index.xml"
@@ -218,6 +221,7 @@ Public Class Form1Tests
             Assert.Contains("404 Error: " & u & "/gone.xml", log)
             Assert.Contains("404 Error: " & u & "/gone.xml.gz", log)
             Assert.Contains("Uncaught Error: http://127.0.0.1:1/down.xml", log)
+            Assert.Contains("Uncaught Error: http://[bad/x.xml.gz", log)
             Assert.Equal({u & "/a", u & "/b", u & "/c"}, IO.File.ReadAllLines(Path.Combine(folder, "URL-list-0.txt")).OrderBy(Function(l) l))
         End Using
     End Sub
@@ -271,6 +275,13 @@ Public Class Form1Tests
             Run(f, "write_out_buffer")
             Assert.Equal({"http://sitemaps.test/1", "http://sitemaps.test/2", "http://sitemaps.test/3"}, IO.File.ReadAllLines(Path.Combine(folder, "URL-list-0.txt")))
             Assert.Equal({"http://sitemaps.test/4", "http://sitemaps.test/5"}, IO.File.ReadAllLines(Path.Combine(folder, "URL-list-1.txt")))
+
+            Directory.Delete(folder, True)
+            Part(f, "listof_pages").Add("http://sitemaps.test/6")
+            SetPart(f, "writing_file", True)
+            Run(f, "write_out_buffer")
+            Assert.False(Part(f, "writing_file"))
+            Assert.Contains("Could not write: " & folder & "\URL-list-1.txt", CType(Part(f, "debug_out_list"), List(Of String)))
         End Using
     End Sub
 
