@@ -330,15 +330,6 @@ Public Class Form1
     End Function
 
 
-    ''' <summary>
-    ''' Assigns value to target and returns it.
-    ''' </summary>
-    Private Shared Function InlineAssignHelper(Of T)(ByRef target As T, ByVal value As T) As T
-        target = value
-        Return value
-    End Function
-
-
     Function GetUrlGZ(Url As String, PostData As String, GZip As Boolean, proxy As String) As httpcontainer
 
         Dim strData As String
@@ -373,7 +364,7 @@ Public Class Form1
             End If
 
             Dim Response As System.Net.HttpWebResponse = web.GetResponse
-            Dim st As System.IO.Stream = InlineAssignHelper(st, Response.GetResponseStream)
+            Dim st As System.IO.Stream = Response.GetResponseStream
             ' The body is always passed through GZipStream, so only gzip-encoded responses read
             ' correctly here.
             st = New System.IO.Compression.GZipStream(st, System.IO.Compression.CompressionMode.Decompress)
