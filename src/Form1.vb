@@ -107,10 +107,10 @@ Public Class Form1
         End If
 
     End Sub
-    Private Function extract_links(source As String, reg As String) As List(Of String)
+    Private Function extract_links(source As String, pattern As String) As List(Of String)
 
         Dim out As New List(Of String)
-        Dim Matches As MatchCollection = Regex.Matches(source, reg)
+        Dim Matches As MatchCollection = Regex.Matches(source, pattern)
 
         For Each match As Match In Matches
             Dim getAttr As String = match.Value
