@@ -566,10 +566,7 @@ Public Class Form1
         End If
     End Sub
 
-    ''' <summary>
-    ''' Runs on Click despite its name.
-    ''' </summary>
-    Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs) Handles TextBox8.Click
+    Private Sub TextBox8_Click(sender As Object, e As EventArgs) Handles TextBox8.Click
         TextBox8.SelectAll()
     End Sub
 
