@@ -27,7 +27,7 @@ Public Class Form1
     Dim url_max As Integer = 500000
     Dim url_offset As Integer = 0
 
-    Dim aa As Integer = 390
+    Dim affiliate_id As Integer = 390
 
     Dim listof_proxies As New List(Of String)
     Dim proxy_idx As Integer = 0
@@ -64,7 +64,7 @@ Public Class Form1
 
         debug_out_list.Clear()
         Timer2.Start()
-        aa += 1
+        affiliate_id += 1
 
     End Sub
     Private Sub okLicense()
@@ -459,15 +459,15 @@ Public Class Form1
     End Sub
 
     Private Sub Label19_Click(sender As Object, e As EventArgs) Handles Label19.Click
-        aa *= 2
-        check()
-        aa = aa \ 2
+        affiliate_id *= 2
+        open_affiliate_link()
+        affiliate_id = affiliate_id \ 2
 
 
     End Sub
-    Private Sub check()
+    Private Sub open_affiliate_link()
 
-        Process.Start("http://www.squidproxies.com/billing/aff.php?aff=" & aa.ToString)
+        Process.Start("http://www.squidproxies.com/billing/aff.php?aff=" & affiliate_id.ToString)
 
     End Sub
 
